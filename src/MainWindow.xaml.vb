@@ -38,7 +38,8 @@ Public Class MainWindow
         'Sie sind in Carousel 11
         Dim sAktuellesElement As String
         ' Which brochure opens depends on the Name of the selected panel, so panel names in the
-        ' XAML must match these strings.
+        ' XAML must match these strings. A double-click before any panel is selected opens nothing.
+        If CType(sender, RadCarousel).SelectedItem Is Nothing Then Exit Sub
         sAktuellesElement = CType(CType(sender, RadCarousel).SelectedItem, RadCarouselPanel).Name
 
         If sAktuellesElement = "Panel11" Then
@@ -51,10 +52,11 @@ Public Class MainWindow
                 End If
                 ' Starting a PDF path opens it with the program associated with .pdf; a missing
                 ' file or missing association raises an exception caught below, and the user sees
-                ' no message.
+                ' its message.
                 System.Diagnostics.Process.Start(path & "Assets\emis.broschuere.pdf")
             Catch ex As Exception
                 Dim sMsg As String = ex.Message
+                MsgBox(sMsg)
             End Try
         ElseIf sAktuellesElement = "Panel12" Then
             Try
@@ -65,6 +67,7 @@ Public Class MainWindow
                 System.Diagnostics.Process.Start(path & "Assets\emis.editionsuebersicht.pdf")
             Catch ex As Exception
                 Dim sMsg As String = ex.Message
+                MsgBox(sMsg)
             End Try
         ElseIf sAktuellesElement = "Panel13" Then
             Try
@@ -75,6 +78,7 @@ Public Class MainWindow
                 System.Diagnostics.Process.Start(path & "Assets\emis.service_und_supportlevels.pdf")
             Catch ex As Exception
                 Dim sMsg As String = ex.Message
+                MsgBox(sMsg)
             End Try
 
         End If
@@ -97,6 +101,7 @@ Public Class MainWindow
             System.Diagnostics.Process.Start("mstsc.exe", Chr(34) & path & "Assets\emisdemo.RDP" & Chr(34))
         Catch ex As Exception
             Dim sMsg As String = ex.Message
+            MsgBox(sMsg)
         End Try
     End Sub
 
