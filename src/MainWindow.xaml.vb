@@ -12,7 +12,7 @@ Public Class MainWindow
     ''' Number of the image pressed once and waiting for a second press; 0 means none is pending,
     ''' and no image uses 0.
     ''' </summary>
-    Dim xKlickAnzahl As Int32
+    Dim xWartendeNummer As Int32
 
     ''' <summary>
     ''' Media1 has LoadedBehavior Manual, so the intro starts only through Play here; this runs on
@@ -112,8 +112,8 @@ Public Class MainWindow
     ''' </summary>
     Sub LadeVideo(ByVal Nummer As Int32)
 
-        If xKlickAnzahl <> Nummer Then
-            xKlickAnzahl = Nummer
+        If xWartendeNummer <> Nummer Then
+            xWartendeNummer = Nummer
         Else
             ' The intro is stopped while the modal video dialog is open and restarted after it
             ' closes.
@@ -177,7 +177,7 @@ Public Class MainWindow
             v.ShowDialog()
             Media1.Play()
             ' Clearing the pending number means the next video again needs two presses.
-            xKlickAnzahl = 0
+            xWartendeNummer = 0
         End If
 
     End Sub
