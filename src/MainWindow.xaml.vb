@@ -55,8 +55,7 @@ Public Class MainWindow
                 ' its message.
                 System.Diagnostics.Process.Start(path & "Assets\emis.broschuere.pdf")
             Catch ex As Exception
-                Dim sMsg As String = ex.Message
-                MsgBox(sMsg)
+                MsgBox(ex.Message)
             End Try
         ElseIf sAktuellesElement = "Panel12" Then
             Try
@@ -66,8 +65,7 @@ Public Class MainWindow
                 End If
                 System.Diagnostics.Process.Start(path & "Assets\emis.editionsuebersicht.pdf")
             Catch ex As Exception
-                Dim sMsg As String = ex.Message
-                MsgBox(sMsg)
+                MsgBox(ex.Message)
             End Try
         ElseIf sAktuellesElement = "Panel13" Then
             Try
@@ -77,8 +75,7 @@ Public Class MainWindow
                 End If
                 System.Diagnostics.Process.Start(path & "Assets\emis.service_und_supportlevels.pdf")
             Catch ex As Exception
-                Dim sMsg As String = ex.Message
-                MsgBox(sMsg)
+                MsgBox(ex.Message)
             End Try
 
         End If
@@ -100,8 +97,7 @@ Public Class MainWindow
             ' mstsc as one argument.
             System.Diagnostics.Process.Start("mstsc.exe", Chr(34) & path & "Assets\emisdemo.RDP" & Chr(34))
         Catch ex As Exception
-            Dim sMsg As String = ex.Message
-            MsgBox(sMsg)
+            MsgBox(ex.Message)
         End Try
     End Sub
 
