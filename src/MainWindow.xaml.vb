@@ -95,7 +95,7 @@ Public Class MainWindow
             End If
             ' The .RDP path is wrapped in quotes so an install directory containing spaces reaches
             ' mstsc as one argument.
-            System.Diagnostics.Process.Start("mstsc.exe", Chr(34) & path & "Assets\emisdemo.RDP" & Chr(34))
+            System.Diagnostics.Process.Start("mstsc.exe", ControlChars.Quote & path & "Assets\emisdemo.RDP" & ControlChars.Quote)
         Catch ex As Exception
             MsgBox(ex.Message)
         End Try
